@@ -275,13 +275,13 @@ Public Class FrmControl
             ' every second.
             If status_sonar = False Then
                 Timer_Distancia.Enabled = False
-                Button9.Image = Image.FromFile("C:\Documents and Settings\UsuarioEjemplo\Mis documentos\Tesis\imagenes\SONAR_ON.png")
+                Button9.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "SONAR_ON.png"))
                 LBDistancia.Text = Nothing
 
             Else
 
 
-                Button9.Image = Image.FromFile("C:\Documents and Settings\UsuarioEjemplo\Mis documentos\Tesis\imagenes\SONAROFF.png")
+                Button9.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "SONAROFF.png"))
                 ' Port 4 is configured again on every tick, before each sonar request.
                 I2CPuerto.Tipo_Sensor(Form1.SerialPort1, I2C.PuertosNXT.Puerto4, I2C.TipoSensor.LowSpeed_9V, I2C.ModoSensor.RawMode)
 
