@@ -13,7 +13,7 @@ Public Class Brick
             ' the full exception text.
             datos(0) = Len(Nombre) + 3
             datos(1) = 0
-            datos(2) = 1    'code
+            datos(2) = &H81    'sin respuesta, como abrirarchivo
             datos(3) = &H98
             For i = 1 To Len(Nombre)
                 datos(i + 3) = Asc(Mid(Nombre, i, 1))
