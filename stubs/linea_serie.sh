@@ -10,9 +10,7 @@ sed 's|^\(\s*\)\(<dllmap dll="MonoPosixHelper"\)|\1<dllmap dll="MonoPosixHelper"
 export MONO_CONFIG="$dir/config" NXT_PC="$dir/pc" NXT_BRICK="$dir/brick"
 socat pty,raw,echo=0,link="$NXT_PC" pty,raw,echo=0,link="$NXT_BRICK" &
 socat_pid=$!
+trap 'kill "$socat_pid" 2>/dev/null; rm -rf "$dir"' EXIT
+trap 'exit 143' TERM INT HUP
 for _ in $(seq 50); do [ -e "$NXT_PC" ] && [ -e "$NXT_BRICK" ] && break; sleep 0.1; done
 "$@"
-status=$?
-kill "$socat_pid" 2>/dev/null
-rm -rf "$dir"
-exit $status
