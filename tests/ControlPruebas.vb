@@ -10,7 +10,7 @@ Public Class ControlPruebas
         Return Bytes(12, 0, &H80, &H4, puerto, potencia, &H7, &H1, 30, &H20, 0, 0, 0, 0)
     End Function
 
-    ''' <summary>Presses and releases a drive button; gives the powers of A and B while held.</summary>
+    ''' <summary>Presses and releases a drive button, whose release stops A and B; gives their powers while held.</summary>
     Function Conducir(ByVal boton As Button) As Integer()
         Dim pulsar = Hacer(Sub() Raton(boton, "OnMouseDown"))
         Dim a As Byte() = Telegrama(), b As Byte() = Telegrama()
@@ -19,24 +19,20 @@ Public Class ControlPruebas
         Assert.Equal(Salida(0, 0), Telegrama())
         Assert.Equal(Salida(1, 0), Telegrama())
         Esperar(soltar)
-        Assert.Equal({a(4), b(4)}, Bytes(0, 1))
+        Assert.Equal(Salida(0, a(5)), a)
+        Assert.Equal(Salida(1, b(5)), b)
         Return {a(5), b(5)}
     End Function
 
     <Fact>
     Sub Conducir_mientras_se_mantiene_el_boton_y_Stop()
-        Dim pulsar = Hacer(Sub()
-                               PantallaControl.TBVelocidad.Value = 60
-                               Raton(PantallaControl.BTUp, "OnMouseDown")
-                           End Sub)
-        Assert.Equal(Salida(0, 60), Telegrama())
-        Assert.Equal(Salida(1, 60), Telegrama())
-        Esperar(pulsar)
-        Dim soltar = Hacer(Sub() Raton(PantallaControl.BTUp, "OnMouseUp"))
-        Assert.Equal(Salida(0, 0), Telegrama())
-        Assert.Equal(Salida(1, 0), Telegrama())
-        Esperar(soltar)
-        Dim parar = Hacer(Sub() PantallaControl.BTStop.PerformClick())
+        Dim c As FrmControl = Nothing
+        EnUI(Sub()
+                 c = PantallaControl
+                 c.TBVelocidad.Value = 60
+             End Sub)
+        Assert.Equal({60, 60}, Conducir(c.BTUp))
+        Dim parar = Hacer(Sub() c.BTStop.PerformClick())
         Assert.Equal(Salida(0, 0), Telegrama())
         Assert.Equal(Salida(1, 0), Telegrama())
         Esperar(parar)
@@ -45,9 +41,11 @@ Public Class ControlPruebas
 
     <Fact>
     Sub Cada_direccion_reparte_la_velocidad_entre_A_y_B()
-        EnUI(Sub() PantallaControl.TBVelocidad.Value = 60)
         Dim c As FrmControl = Nothing
-        EnUI(Sub() c = PantallaControl)
+        EnUI(Sub()
+                 c = PantallaControl
+                 c.TBVelocidad.Value = 60
+             End Sub)
         ' Reverse is 256 minus the speed (196 is -60); the diagonals take 25 off one wheel.
         Assert.Equal({60, 60}, Conducir(c.Button2))
         Assert.Equal({196, 196}, Conducir(c.BTDown))
