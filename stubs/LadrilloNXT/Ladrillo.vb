@@ -88,7 +88,9 @@ Module Ladrillo
                 Console.WriteLine(String.Format("SETINPUTMODE puerto {0} tipo &H{1:X2} modo &H{2:X2}", t(2) + 1, t(3), t(4)))
             Case &HB
                 Console.WriteLine("GETBATTERYLEVEL")
-                Return {0, Numero(Val(ajustes("bateria")), 2)(0), Numero(Val(ajustes("bateria")), 2)(1)}
+                Dim r(2) As Byte
+                Array.Copy(Numero(Val(ajustes("bateria")), 2), 0, r, 1, 2)
+                Return r
             Case &HF
                 Dim pedido(t(3) - 1) As Byte
                 Array.Copy(t, 5, pedido, 0, t(3))
@@ -104,14 +106,17 @@ Module Ladrillo
                 Dim corriendo As Boolean = programa <> "" And Now < fin_programa
                 Console.WriteLine("GETCURRENTPROGRAMNAME: " & If(corriendo, programa, "ninguno"))
                 Dim r(20) As Byte
-                If Not corriendo Then r(0) = &HEC
-                If corriendo Then Text.Encoding.ASCII.GetBytes(programa, 0, Math.Min(programa.Length, 19), r, 1)
+                If corriendo Then
+                    Text.Encoding.ASCII.GetBytes(programa, 0, Math.Min(programa.Length, 19), r, 1)
+                Else
+                    r(0) = &HEC
+                End If
                 Return r
             Case &H180
-                Dim archivo As String = Path.Combine(carpeta, Texto(t, 2))
-                Console.WriteLine("OPEN READ " & Texto(t, 2))
-                If Not File.Exists(archivo) Then Return {&H87, 0, 0, 0, 0, 0}
-                abierto = File.ReadAllBytes(archivo)
+                Dim archivo As String = Texto(t, 2)
+                Console.WriteLine("OPEN READ " & archivo)
+                If Not File.Exists(Path.Combine(carpeta, archivo)) Then Return {&H87, 0, 0, 0, 0, 0}
+                abierto = File.ReadAllBytes(Path.Combine(carpeta, archivo))
                 Dim r() As Byte = {0, 1, 0, 0, 0, 0}
                 Array.Copy(Numero(abierto.Length, 4), 0, r, 2, 4)
                 Return r
