@@ -46,8 +46,8 @@ Public Class Brick
             returndata(i) = puertocom.ReadByte
         Next
 
-        ' Byte 8 is the whole part and byte 7 the tenths, so bytes 1 and 5 give 1.5.
-        frimware = returndata(8) + (0.1) * returndata(7)
+        ' Byte 8 is the major version and byte 7 the minor, in hundredths: 1 and 28 give 1.28.
+        frimware = returndata(8) + returndata(7) / 100
         firmware = frimware
     End Function
 
