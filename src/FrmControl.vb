@@ -176,13 +176,13 @@ Public Class FrmControl
             ' one character, so ten reads give ten characters to compare with the ten-character
             ' list entries.
             For j = 1 To 10 'lee la tarjeta en el puerto 2
+                k = 0
                 ' This sends the request again for as long as the read returns 1.
                 Do
                     I2CPuerto.I2C_Escribir(Form1.SerialPort1, I2C.PuertosNXT.Puerto2, j, 1) ' direccion con (bc)
                     status_bus = I2CPuerto.I2C_Leer(Form1.SerialPort1, I2C.PuertosNXT.Puerto2)
                 Loop While (status_bus = 1)
-                ' k is set to 0 only once, before the loop. The 10 attempts are therefore shared
-                ' across all ten bytes, not given to each byte.
+                ' k is set to 0 for each byte, so each byte gets its own 10 attempts.
                 Do While (status_bus = 0)
                     If (k = 10) Then Exit Do 'intentando 10 veces 
                     I2CPuerto.I2C_Escribir(Form1.SerialPort1, I2C.PuertosNXT.Puerto2, j, 1) ' direccion con (bc)
@@ -232,6 +232,8 @@ Public Class FrmControl
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Button7.Enabled = True
+            Button8.Enabled = True
         End Try
 
     End Sub
@@ -254,6 +256,9 @@ Public Class FrmControl
             Button8.Enabled = True
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Button7.Enabled = True
+            Button8.Enabled = True
+            Form1.PictureBox4.Visible = False
         End Try
     End Sub
 

@@ -135,22 +135,38 @@ Public Class ControlPruebas
     End Sub
 
     <Fact>
-    Sub Un_modulo_que_no_responde_se_intenta_10_veces_en_total()
+    Sub Un_modulo_que_no_responde_se_intenta_10_veces_por_caracter()
         Dim leer = Hacer(Sub()
                              Principal.TBConsola.Clear()
                              PantallaControl.Button8.PerformClick()
                          End Sub)
-        ' The first character takes its read and all 10 retries; the other nine, one read each.
-        For i As Integer = 1 To 20
+        ' Each character takes its read and 10 retries.
+        For i As Integer = 1 To 110
             ResponderI2C(0)
         Next
         Esperar(leer)
         EnUI(Sub()
                  Dim lineas As String() = Principal.TBConsola.Lines
-                 Assert.Equal(10, lineas.Count(Function(l) l = "Puerto 2 no responde. Verificar si modulo esta encendido"))
+                 Assert.Equal(100, lineas.Count(Function(l) l = "Puerto 2 no responde. Verificar si modulo esta encendido"))
                  Assert.True(PantallaControl.Button8.Enabled)
              End Sub)
         Assert.Equal(0, Ladrillo.BytesToRead)
+    End Sub
+
+    <Fact>
+    Sub Un_error_del_puerto_al_leer_el_tag_devuelve_los_botones()
+        ' The module never answers: each read ends at the port's ReadTimeout with a message.
+        For Each boton As String In {"Button7", "Button8"}
+            Dim leer = Hacer(Sub() CType(PantallaControl.Controls.Find(boton, True)(0), Button).PerformClick())
+            Telegrama()
+            Telegrama()
+            Esperar(leer)
+            EnUI(Sub()
+                     Assert.True(PantallaControl.Button7.Enabled And PantallaControl.Button8.Enabled)
+                     Assert.False(Principal.PictureBox4.Visible)
+                 End Sub)
+        Next
+        Assert.Equal(2, Mensajes.Count)
     End Sub
 
     <Fact>
