@@ -167,6 +167,14 @@ Public Class FrmTemp
 
         End If
 
+        p.Dispose()
+        p1.Dispose()
+        p2.Dispose()
+        f.Dispose()
+        f0.Dispose()
+        f2.Dispose()
+        textBrush.Dispose()
+
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTTiempoReal_Iniciar.Click
@@ -215,6 +223,9 @@ Public Class FrmTemp
             ' x = 20 + h gives one pixel per elapsed second whatever PASO is. The Tiempo_Muestreo
             ' maximum of 450 s lands at x = 470, inside the axis end at 480.
             myGraphics.DrawString("*", f2, textBrush, CType((20 + h), Single), CType(139 - LECTURAI2C, Single))
+            myGraphics.Dispose()
+            f2.Dispose()
+            textBrush.Dispose()
 
             h = h + PASO.Value
 
@@ -333,6 +344,7 @@ Public Class FrmTemp
             LBTiempo_Final.Text = "NO ASIGNADO"
             LBTiempo_Inicio.Text = "NO ASIGNADO"
             LBMuestras.Text = "NO IDENTIFICADA"
+            Form1.TBConsola.AppendText("El archivo ha sido guardado" & vbCrLf)
 
         Catch ex As Exception
             Form1.TBConsola.AppendText("Error" & ex.Message & vbCrLf)
@@ -341,7 +353,6 @@ Public Class FrmTemp
                 zzz.Close()
             End If
             'vaciamos la lista '
-            Form1.TBConsola.AppendText("El archivo ha sido guardado" & vbCrLf)
             ' The samples and elapsed time are discarded whether or not the write succeeded.
             lista.Items.Clear()
             h = 0

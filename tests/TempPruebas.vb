@@ -85,6 +85,7 @@ Public Class TempPruebas
                  Principal.TBConsola.Clear()
                  PantallaTemp.BTTiempoReal_Guardar.PerformClick()
                  Assert.StartsWith("Error", Principal.TBConsola.Text)
+                 Assert.DoesNotContain("El archivo ha sido guardado", Principal.TBConsola.Text)
                  Assert.True(PantallaTemp.BTTiempoReal_Iniciar.Enabled)
              End Sub)
         Assert.False(Marca(Grafico(), 20, 114))
