@@ -166,7 +166,6 @@ Public Class FrmControl
             Dim k As Byte = Nothing
             Dim status_bus As Byte = Nothing
 
-            k = 0
             ' Both read buttons stay disabled while the serial exchange runs, so another read
             ' cannot start in the middle of one.
             Button8.Enabled = False

@@ -156,8 +156,10 @@ Public Class ControlPruebas
     <Fact>
     Sub Un_error_del_puerto_al_leer_el_tag_devuelve_los_botones()
         ' The module never answers: each read ends at the port's ReadTimeout with a message.
-        For Each boton As String In {"Button7", "Button8"}
-            Dim leer = Hacer(Sub() CType(PantallaControl.Controls.Find(boton, True)(0), Button).PerformClick())
+        Dim c As FrmControl = Nothing
+        EnUI(Sub() c = PantallaControl)
+        For Each boton As Button In {c.Button7, c.Button8}
+            Dim leer = Hacer(Sub() boton.PerformClick())
             Telegrama()
             Telegrama()
             Esperar(leer)
