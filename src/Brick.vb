@@ -6,7 +6,6 @@ Public Class Brick
     Public Sub ponerNombre(ByVal Nombre As String, ByRef puertocom As SerialPort)
         Dim i As Integer
         Dim datos(64) As Byte
-        Dim buff As String
         Try
 
             ' This uses the same framing and the 60-character limit as abrirarchivo; errors show
@@ -19,7 +18,6 @@ Public Class Brick
                 datos(i + 3) = Asc(Mid(Nombre, i, 1))
             Next
             datos(Len(Nombre) + 4) = 0
-            buff = New String(datos.ToString)
 
             puertocom.Write(datos, 0, Len(Nombre) + 5)
 
@@ -32,7 +30,6 @@ Public Class Brick
     ''' There is no Try here, so a timeout or closed port reaches the caller.
     ''' </summary>
     Public Function firmware(ByRef puertocom As SerialPort) As Double
-        Dim frimware As Double
         Dim datos(64), returndata(9) As Byte
         Dim i As Integer
         datos(0) = &H3
@@ -47,13 +44,12 @@ Public Class Brick
         Next
 
         ' Byte 8 is the major version and byte 7 the minor, in hundredths: 1 and 28 give 1.28.
-        frimware = returndata(8) + returndata(7) / 100
-        firmware = frimware
+        firmware = returndata(8) + returndata(7) / 100
     End Function
 
     Public Function bateria(ByRef puertocom As SerialPort) As Integer
 
-        Dim datos(5), head(6) As Byte
+        Dim datos(5), respuesta(6) As Byte
         Dim i As Integer
         Try
             datos(0) = &H2
@@ -61,14 +57,15 @@ Public Class Brick
             datos(2) = 0
             datos(3) = &HB
             puertocom.Write(datos, 0, 4)
-            head(0) = puertocom.ReadByte
-            head(1) = puertocom.ReadByte
-            ' head(0) is the reply length; head has seven slots, so a length above 5 throws.
-            For i = 2 To 1 + head(0)
-                head(i) = puertocom.ReadByte
+            respuesta(0) = puertocom.ReadByte
+            respuesta(1) = puertocom.ReadByte
+            ' respuesta(0) is the reply length; respuesta has seven slots, so a length above 5
+            ' throws.
+            For i = 2 To 1 + respuesta(0)
+                respuesta(i) = puertocom.ReadByte
             Next
             ' The value is little-endian: 0x1C and 0x20 give 28 + 32*256 = 8220.
-            bateria = head(5) + head(6) * &H100
+            bateria = respuesta(5) + respuesta(6) * &H100
         Catch err As Exception
             ' After the message the function returns 0.
             MsgBox(err.Message + " Verificar energia del Robot")
@@ -76,7 +73,7 @@ Public Class Brick
     End Function
     Public Function bateria(ByRef puertocom As SerialPort, ByRef cuadro As PictureBox) As Integer
 
-        Dim datos(5), head(6) As Byte
+        Dim datos(5), respuesta(6) As Byte
         Dim i As Integer
 
         Try
@@ -85,12 +82,12 @@ Public Class Brick
             datos(2) = 0
             datos(3) = &HB
             puertocom.Write(datos, 0, 4)
-            head(0) = puertocom.ReadByte
-            head(1) = puertocom.ReadByte
-            For i = 2 To 1 + head(0)
-                head(i) = puertocom.ReadByte
+            respuesta(0) = puertocom.ReadByte
+            respuesta(1) = puertocom.ReadByte
+            For i = 2 To 1 + respuesta(0)
+                respuesta(i) = puertocom.ReadByte
             Next
-            bateria = head(5) + head(6) * &H100
+            bateria = respuesta(5) + respuesta(6) * &H100
         Catch ex As Exception
             ' This overload reports failure by showing cuadro and returning 0, with no message
             ' box.
