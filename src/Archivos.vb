@@ -36,9 +36,9 @@ Public Class Archivos
     End Sub
 
     Public Sub subir(ByRef puertocom As SerialPort)
-        Dim nmh, numero, lecturalow, lecturahigh As Byte
+        Dim numero, lecturalow, lecturahigh As Byte
         Dim datos(13), entrada(10), leer(1032) As Byte
-        Dim i, kl, longitud, bytesarchivo As Integer
+        Dim i, longitud, bytesarchivo As Integer
 
         Try
             datos(0) = 12       'Tamaño del mensaje al robot
@@ -159,8 +159,8 @@ Public Class Archivos
     Public Function Obtener_Nombre_Programa(ByRef puertocom As SerialPort) As String
         Dim datos(64), returndata(25) As Byte
         Dim i, p As Integer
-        Dim conteo As String
-        conteo = Nothing
+        Dim nombre As String
+        nombre = Nothing
 
         Try
             datos(0) = &H2
@@ -176,9 +176,9 @@ Public Class Archivos
             Next
 
             For p = 5 To 14
-                conteo = conteo & Chr(returndata(p))
+                nombre = nombre & Chr(returndata(p))
             Next
-            Obtener_Nombre_Programa = conteo 
+            Obtener_Nombre_Programa = nombre
 
         Catch err As Exception
 
