@@ -10,7 +10,7 @@ Imports Microsoft.VisualBasic
 Public Class Archivos
 
 
-    Public Sub abrirarchivo(ByRef puertocom As SerialPort, ByVal Nombre As String)
+    Public Sub Iniciar_Programa(ByRef puertocom As SerialPort, ByVal Nombre As String)
         Dim datos(64) As Byte, i As Integer
         Try
 
@@ -135,8 +135,8 @@ Public Class Archivos
         Dim datos(64) As Byte
 
         Try
-            ' Sound requests carry one more fixed byte than abrirarchivo, so the count is the name
-            ' length plus 4 and names are limited to 59 characters.
+            ' Sound requests carry one more fixed byte than Iniciar_Programa, so the count is the
+            ' name length plus 4 and names are limited to 59 characters.
             datos(0) = Len(Nombre) + 4
             datos(1) = 0
             datos(2) = &H80

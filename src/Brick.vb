@@ -8,11 +8,11 @@ Public Class Brick
         Dim datos(64) As Byte
         Try
 
-            ' This uses the same framing and the 60-character limit as abrirarchivo; errors show
-            ' the full exception text.
+            ' This uses the same framing and the 60-character limit as Iniciar_Programa; errors
+            ' show the full exception text.
             datos(0) = Len(Nombre) + 3
             datos(1) = 0
-            datos(2) = &H81    'sin respuesta, como abrirarchivo
+            datos(2) = &H81    'sin respuesta, como Iniciar_Programa
             datos(3) = &H98
             For i = 1 To Len(Nombre)
                 datos(i + 3) = Asc(Mid(Nombre, i, 1))

@@ -373,7 +373,7 @@ Public Class FrmTemp
 
     Private Sub BTIniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTIniciar.Click
 
-        Archivo_NXT.abrirarchivo(Form1.SerialPort1, "ds1820.rxe")
+        Archivo_NXT.Iniciar_Programa(Form1.SerialPort1, "ds1820.rxe")
         ' The brick is polled every 3 s for the running program.
         Timer2.Interval = 3000
         Timer2.Enabled = True
