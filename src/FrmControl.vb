@@ -3,7 +3,7 @@ Public Class FrmControl
     Dim Inbox As New Mailbox
     Dim Archivos_Control As New Archivos
 
-    Dim motorB As New Motor
+    Dim motores As New Motor
     Dim velocidad As Int16
     Dim turnratio As Int16 = 30
     Dim rotacion As Int16 = 0
@@ -17,9 +17,9 @@ Public Class FrmControl
     Private Sub BTStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTStop.Click
 
         velocidad = 0
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
@@ -29,9 +29,9 @@ Public Class FrmControl
     ''' </summary>
     Private Sub BTUp_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTUp.MouseDown, Button2.MouseDown
         velocidad = TBVelocidad.Value
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                         turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
@@ -40,9 +40,9 @@ Public Class FrmControl
         ' Reverse is sent as 256 minus the speed, which is the two's complement byte of the
         ' negative speed. For example, a speed of 25 gives 231, which reads as -25 when taken as a
         ' signed byte.
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
@@ -51,56 +51,56 @@ Public Class FrmControl
     ''' </summary>
     Private Sub BTRight_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTRight.MouseDown, Button4.MouseDown
         velocidad = TBVelocidad.Value
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                                 turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                                 turnratio, Motor.runstate.motor_run_state_running, rotacion)
 
     End Sub
 
     Private Sub BTLeft_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTLeft.MouseDown
         velocidad = TBVelocidad.Value
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                                 turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                         turnratio, Motor.runstate.motor_run_state_running, rotacion)
 
     End Sub
 
     Private Sub BTRightUp_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTRightUp.MouseDown, Button3.MouseDown
         velocidad = TBVelocidad.Value
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
         ' The right-up diagonal slows port B by 25. At a speed of 60, port A gets 60 and port B
         ' gets 35. At a speed of 25, port B gets 0.
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad - 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad - 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
     Private Sub BTLeftUp_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTLeftUp.MouseDown, Button1.MouseDown
         velocidad = TBVelocidad.Value
         ' This is the mirror of the right-up case. Port A is the one slowed by 25.
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad - 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad - 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                     turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
     Private Sub BTRightDown_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTRightDown.MouseDown, Button6.MouseDown
         velocidad = TBVelocidad.Value
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
         ' Adding 25 after 256 minus the speed reverses port B at 25 less. At a speed of 60, port A
         ' gets 196 (-60) and port B gets 221 (-35).
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad + 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad + 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
     Private Sub BLeftDown_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BLeftDown.MouseDown
         velocidad = TBVelocidad.Value
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad + 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, 256 - velocidad + 25, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
@@ -113,9 +113,9 @@ Public Class FrmControl
         Button3.MouseUp, Button4.MouseUp, Button5.MouseUp, Button6.MouseUp
 
         velocidad = 0
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoA, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                      turnratio, Motor.runstate.motor_run_state_running, rotacion)
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoB, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                     turnratio, Motor.runstate.motor_run_state_running, rotacion)
 
     End Sub
@@ -125,13 +125,13 @@ Public Class FrmControl
     ''' </summary>
     Private Sub BTBrazoUp_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTBrazoUp.MouseDown
         velocidad = 5
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoC, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoC, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                                 turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
     Private Sub BTBrazoDown_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTBrazoDown.MouseDown
         velocidad = 5
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoC, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoC, 256 - velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                                 turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
@@ -140,7 +140,7 @@ Public Class FrmControl
     ''' </summary>
     Private Sub BTBrazoUp_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BTBrazoUp.MouseUp, BTBrazoDown.MouseUp
         velocidad = 0
-        motorB.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoC, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
+        motores.setoutputstate(Form1.SerialPort1, Motor.puerto.puertoC, velocidad, Motor.modo.motoron_brake_regulated, Motor.regulacion.regulation_mode_motor_speed, _
                                 turnratio, Motor.runstate.motor_run_state_running, rotacion)
     End Sub
 
@@ -160,7 +160,6 @@ Public Class FrmControl
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Try
 
-            Dim i As Byte = 1
             Dim j As Byte = 1
             Dim ID As String = Nothing
             Dim k As Byte = Nothing
@@ -238,7 +237,6 @@ Public Class FrmControl
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Try
-            Dim i As Byte = 1
             Dim status_bus As Byte = Nothing
             Button7.Enabled = False
             Button8.Enabled = False
