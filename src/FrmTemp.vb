@@ -177,7 +177,7 @@ Public Class FrmTemp
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTTiempoReal_Iniciar.Click
+    Private Sub BTTiempoReal_Iniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTTiempoReal_Iniciar.Click
 
         Tiempo_Muestreo.Enabled = False
         PASO.Enabled = False
@@ -247,7 +247,7 @@ Public Class FrmTemp
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTTiempoReal_Parar.Click
+    Private Sub BTTiempoReal_Parar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTTiempoReal_Parar.Click
 
         BTTiempoReal_Parar.Enabled = False
         BTTiempoReal_Guardar.Enabled = True
