@@ -304,7 +304,7 @@ Public Class FrmTemp
 
     Private Sub BTTiempoReal_Guardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTTiempoReal_Guardar.Click
         Check_TIEMPOREAL.Enabled = True
-        Dim zzz As StreamWriter
+        Dim escritor As StreamWriter
         ' Header lines are appended after the samples, so the file lists samples first.
         lista.Items.Add("MUESTRA: " & LBMuestras.Text)
         lista.Items.Add("Fecha de Captura: " & Today)
@@ -312,12 +312,10 @@ Public Class FrmTemp
         lista.Items.Add("Tiempo de Final de Captura: " & LBTiempo_Final.Text)
         lista.Items.Add("Paso: " & PASO.Value.ToString())
 
-        Dim VARI As Byte = 0
         Try
             Dim tmp As String = TimeOfDay()
 
-            Dim dx = Len(tmp)
-            Dim CC As String = Nothing
+            Dim hora As String = Nothing
             ' Colons are dropped from the time so it can form a file name, e.g. 14:05:09 gives
             ' 140509.
             For i As Byte = 0 To (Len(tmp) - 1)
@@ -325,7 +323,7 @@ Public Class FrmTemp
 
 
                 Else
-                    CC = CC + tmp.Chars(i)
+                    hora = hora + tmp.Chars(i)
                 End If
 
             Next
@@ -333,11 +331,11 @@ Public Class FrmTemp
 
             ' The DatosNXT folder must already exist. Otherwise the writer throws, and the error
             ' goes to the console.
-            Dim NombreArchivoCompleto As String = "c:\DatosNXT\" & CC & "-" & DateString.ToString & ".txt" 'Obtenemos solo el nombre
-            zzz = New StreamWriter(NombreArchivoCompleto) 'Creamos el formato para escribir
+            Dim NombreArchivoCompleto As String = "c:\DatosNXT\" & hora & "-" & DateString & ".txt" 'Obtenemos solo el nombre
+            escritor = New StreamWriter(NombreArchivoCompleto) 'Creamos el formato para escribir
 
             For i As Integer = 0 To lista.Items.Count - 1
-                zzz.WriteLine(lista.Items.Item(i))
+                escritor.WriteLine(lista.Items.Item(i))
 
             Next
 
@@ -349,8 +347,8 @@ Public Class FrmTemp
         Catch ex As Exception
             Form1.TBConsola.AppendText("Error" & ex.Message & vbCrLf)
         Finally
-            If Not zzz Is Nothing Then
-                zzz.Close()
+            If Not escritor Is Nothing Then
+                escritor.Close()
             End If
             'vaciamos la lista '
             ' The samples and elapsed time are discarded whether or not the write succeeded.
