@@ -6,9 +6,9 @@ Public Class FrmTemp
     Dim Archivo_NXT As New Archivos
 
     ''' <summary>
-    ''' h is the elapsed seconds of the current capture and also its x offset.
+    ''' The elapsed seconds of the current capture, which are also its x offset.
     ''' </summary>
-    Dim h As Integer = 0
+    Dim segundos_transcurridos As Integer = 0
     ''' <summary>
     ''' This list is never added to the form and serves only as sample storage.
     ''' </summary>
@@ -111,8 +111,8 @@ Public Class FrmTemp
 
             Try
 
-                ' h = 0 means no sample has been taken yet, so there is nothing to redraw.
-                If h = 0 Then
+                ' 0 s elapsed means no sample has been taken yet, so there is nothing to redraw.
+                If segundos_transcurridos = 0 Then
                 Else
 
                     For m = 0 To lista.Items.Count - 1
@@ -220,18 +220,18 @@ Public Class FrmTemp
             ' lista keeps every reading so Paint can redraw the chart and the save can write the
             ' samples out.
             lista.Items.Add(LECTURAI2C.ToString)
-            ' x = 20 + h gives one pixel per elapsed second whatever PASO is. The Tiempo_Muestreo
-            ' maximum of 450 s lands at x = 470, inside the axis end at 480.
-            myGraphics.DrawString("*", f2, textBrush, CType((20 + h), Single), CType(139 - LECTURAI2C, Single))
+            ' x = 20 + segundos_transcurridos gives one pixel per elapsed second whatever PASO is.
+            ' The Tiempo_Muestreo maximum of 450 s lands at x = 470, inside the axis end at 480.
+            myGraphics.DrawString("*", f2, textBrush, CType((20 + segundos_transcurridos), Single), CType(139 - LECTURAI2C, Single))
             myGraphics.Dispose()
             f2.Dispose()
             textBrush.Dispose()
 
-            h = h + PASO.Value
+            segundos_transcurridos = segundos_transcurridos + PASO.Value
 
-            ' Capture stops on the first tick where h reaches the limit. With PASO 2 and a limit
-            ' of 5, samples are taken at h = 2, 4 and 6.
-            If h >= Tiempo_Muestreo.Value Then
+            ' Capture stops on the first tick where the elapsed seconds reach the limit. With PASO 2
+            ' and a limit of 5, samples are taken at 2, 4 and 6 s.
+            If segundos_transcurridos >= Tiempo_Muestreo.Value Then
                 BTTiempoReal_Parar.Enabled = False
                 BTTiempoReal_Guardar.Enabled = True
                 Timer1.Enabled = False
@@ -353,7 +353,7 @@ Public Class FrmTemp
             'vaciamos la lista '
             ' The samples and elapsed time are discarded whether or not the write succeeded.
             lista.Items.Clear()
-            h = 0
+            segundos_transcurridos = 0
 
             ' Hiding and showing the form again makes it repaint, which redraws the chart from the
             ' now empty list.
