@@ -40,9 +40,9 @@ Public Class FrmTemp
 
         Dim g As Graphics = e.Graphics
         Dim p As Pen, p1 As Pen, p2 As Pen, nGrados As Integer, nSegundos As Integer, i As Integer, X2 As Integer, CADENA As String, Y1 As Integer, Y2 As Integer, X1 As Integer
-        Dim fileStream1 As FileStream, n As Integer, StringX As String
+        Dim fileStream1 As FileStream, n As Integer
 
-        Dim f As Font, f0 As Font, f1 As Font, textBrush As SolidBrush, f2 As Font
+        Dim f As Font, f0 As Font, textBrush As SolidBrush, f2 As Font
 
         Dim EnqueTEXTO As String
         Dim MaxCaracteres = 1032
@@ -119,7 +119,7 @@ Public Class FrmTemp
                         ' Each stored sample is redrawn at x = 20 + m × PASO, which matches where
                         ' the timer drew it. For example, with PASO 2 the third sample (m = 2)
                         ' reading 25 goes to (24, 114).
-                        g.DrawString("*", f2, textBrush, CType((20 + m * (PASO.Value)), Single), CType(139 - Val(lista.Items.Item(m)), Single))
+                        g.DrawString("*", f2, textBrush, 20 + m * PASO.Value, 139 - Val(lista.Items.Item(m)))
 
                     Next
 
@@ -136,21 +136,20 @@ Public Class FrmTemp
 
                 fileStream1 = New FileStream("c:\datos.txt", FileMode.Open, FileAccess.Read)
                 ' At most 1032 bytes are read, and only the n bytes actually read become text.
-                n = fileStream1.Read(ArregloBinario, 0, 1032)
+                n = fileStream1.Read(ArregloBinario, 0, MaxCaracteres)
 
                 fileStream1.Close()
 
                 ' Each byte becomes the char with the same code.
                 Array.Copy(ArregloBinario, EnqueBINARIOS, ArregloBinario.Length)
                 EnqueTEXTO = New String(EnqueBINARIOS, 0, n)
-                Dim n3 As Integer = EnqueTEXTO.Length
                 ' CADENA is reused here as the record counter.
                 CADENA = 0
 
                 ' Records are 6 characters apart, and the two-digit temperature starts at
                 ' character 7, then 13, 19 and so on. Any non-digit pair throws and ends plotting
                 ' with a message.
-                For i = 7 To n3 Step 6
+                For i = 7 To EnqueTEXTO.Length Step 6
                     nSegundos = Integer.Parse(Mid(EnqueTEXTO, i, 2))
 
                     ' y = 160 − 21 − value = 139 − value, the same baseline as the live plot. Each
@@ -222,7 +221,7 @@ Public Class FrmTemp
             lista.Items.Add(LECTURAI2C.ToString)
             ' x = 20 + segundos_transcurridos gives one pixel per elapsed second whatever PASO is.
             ' The Tiempo_Muestreo maximum of 450 s lands at x = 470, inside the axis end at 480.
-            myGraphics.DrawString("*", f2, textBrush, CType((20 + segundos_transcurridos), Single), CType(139 - LECTURAI2C, Single))
+            myGraphics.DrawString("*", f2, textBrush, 20 + segundos_transcurridos, 139 - LECTURAI2C)
             myGraphics.Dispose()
             f2.Dispose()
             textBrush.Dispose()
