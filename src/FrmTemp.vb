@@ -39,22 +39,22 @@ Public Class FrmTemp
     Private Sub PictureBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
 
         Dim g As Graphics = e.Graphics
-        Dim p As Pen, p1 As Pen, p2 As Pen, nGrados As Integer, nSegundos As Integer, i As Integer, X2 As Integer, CADENA As String, Y1 As Integer, Y2 As Integer, X1 As Integer
-        Dim fileStream1 As FileStream, n As Integer
+        Dim p As Pen, p1 As Pen, p2 As Pen, nGrados As Integer, i As Integer, Y2 As Integer, CADENA As String, Y1 As Integer, X2 As Integer, X1 As Integer
+        Dim fileStream1 As FileStream, n As Integer, registro As Integer
 
         Dim f As Font, f0 As Font, textBrush As SolidBrush, f2 As Font
 
-        Dim EnqueTEXTO As String
+        Dim TextoArchivo As String
         Dim MaxCaracteres = 1032
-        Dim EnqueBINARIOS(MaxCaracteres) As Char
+        Dim CaracteresArchivo(MaxCaracteres) As Char
         Dim ArregloBinario(MaxCaracteres) As Byte
         Dim ByteGrados As Integer
         Dim ByteSegundos As Integer
         Dim Segundos As Integer = 20
         Dim Grados As Integer = 15
         X1 = 20
-        X2 = 160
-        Y2 = 480
+        Y2 = 160
+        X2 = 480
         Y1 = 140
         g.Clear(Color.White)
 
@@ -68,22 +68,22 @@ Public Class FrmTemp
         f2 = New Font("Verdana", 4, FontStyle.Regular)
 
 
-        g.DrawLine(p, X1, X2 - 20, Y2, Y1) 'Dibuja las coordenadas X,Y 
-        g.DrawLine(p, X1, X2, Segundos, Grados)
+        g.DrawLine(p, X1, Y2 - 20, X2, Y1) 'Dibuja las coordenadas X,Y 
+        g.DrawLine(p, X1, Y2, Segundos, Grados)
 
-        For i = Segundos To Y2 - 10 Step 5
-            g.DrawLine(p1, i, X2 - 20, i, X2 - 15)
+        For i = Segundos To X2 - 10 Step 5
+            g.DrawLine(p1, i, Y2 - 20, i, Y2 - 15)
 
         Next
-        For i = X2 - 10 To Grados + 5 Step -5
+        For i = Y2 - 10 To Grados + 5 Step -5
             g.DrawLine(p1, Segundos - 5, i, Segundos, i)
         Next
 
-        For i = X2 - 10 To Grados + 5 Step -5
-            g.DrawLine(p2, Segundos, i, Y2, i)
+        For i = Y2 - 10 To Grados + 5 Step -5
+            g.DrawLine(p2, Segundos, i, X2, i)
         Next
         g.DrawString("T (ºC)", f, textBrush, Segundos + 2, Grados - 10)
-        g.DrawString("t(min)", f, textBrush, Y2 - 30, Y1 + 10)
+        g.DrawString("t(min)", f, textBrush, X2 - 30, Y1 + 10)
 
         '=========EJE Y=======
         CADENA = "-10"
@@ -101,8 +101,8 @@ Public Class FrmTemp
         ByteSegundos = Val(CADENA)
         ' Labels start at x = 78 and step 60 px, so with one pixel per second label n sits near
         ' minute n from the origin at 20.
-        For i = X1 + 58 To Y2 Step 60
-            g.DrawString(CADENA, f0, textBrush, i, X2 - 10)
+        For i = X1 + 58 To X2 Step 60
+            g.DrawString(CADENA, f0, textBrush, i, Y2 - 10)
             ByteSegundos = ByteSegundos + 1
             CADENA = ByteSegundos
         Next
@@ -141,22 +141,21 @@ Public Class FrmTemp
                 fileStream1.Close()
 
                 ' Each byte becomes the char with the same code.
-                Array.Copy(ArregloBinario, EnqueBINARIOS, ArregloBinario.Length)
-                EnqueTEXTO = New String(EnqueBINARIOS, 0, n)
-                ' CADENA is reused here as the record counter.
-                CADENA = 0
+                Array.Copy(ArregloBinario, CaracteresArchivo, ArregloBinario.Length)
+                TextoArchivo = New String(CaracteresArchivo, 0, n)
+                registro = 0
 
                 ' Records are 6 characters apart, and the two-digit temperature starts at
                 ' character 7, then 13, 19 and so on. Any non-digit pair throws and ends plotting
                 ' with a message.
-                For i = 7 To EnqueTEXTO.Length Step 6
-                    nSegundos = Integer.Parse(Mid(EnqueTEXTO, i, 2))
+                For i = 7 To TextoArchivo.Length Step 6
+                    nGrados = Integer.Parse(Mid(TextoArchivo, i, 2))
 
                     ' y = 160 − 21 − value = 139 − value, the same baseline as the live plot. Each
                     ' record advances one pixel along the time axis.
-                    g.DrawString("*", f2, textBrush, X1 + CADENA, X2 - 21 - nSegundos)
+                    g.DrawString("*", f2, textBrush, X1 + registro, Y2 - 21 - nGrados)
 
-                    CADENA = CADENA + 1
+                    registro = registro + 1
 
                 Next
 
