@@ -1,5 +1,5 @@
 ''' <summary>
-''' FrmControl keeps one Mailbox; no job calls a member of it.
+''' FrmControl keeps one Mailbox; nothing calls a member of it.
 ''' </summary>
 Public Class Mailbox
 End Class
